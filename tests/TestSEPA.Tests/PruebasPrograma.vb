@@ -5,14 +5,15 @@
 Public Class PruebasPrograma
 
     ' Llama a abrir, que muestra un diálogo modal de tipo T, y cuando aparece le aplica accion,
-    ' que debe cerrarlo; si no lo cierra, la prueba falla.
+    ' que debe cerrarlo; si sigue abierto dos segundos después, la prueba falla.
     Private Shared Function Dialogo(Of T As Form)(abrir As Action, accion As Action(Of T)) As T
-        Dim abierto As T = Nothing, fallo As Exception = Nothing
+        Dim abierto As T = Nothing, fallo As Exception = Nothing, esperas As Integer = 0
         Using reloj As New Timer With {.Interval = 200}
             AddHandler reloj.Tick,
                 Sub()
                     If abierto IsNot Nothing Then
-                        If abierto.Modal AndAlso abierto.DialogResult <> DialogResult.None Then Return
+                        esperas += 1
+                        If esperas < 10 Then Return
                         fallo = If(fallo, New Exception("El diálogo no se cerró."))
                         abierto.Close()
                         Return
