@@ -2,6 +2,11 @@ Public Class PruebasLibreria
     Private Shared ReadOnly iso As XNamespace = RaizDelMensaje.EspacioDeNombres
     Private Shared ReadOnly fecha As New DateTime(2013, 12, 31)
 
+    ' El elemento CstmrDrctDbtInitn del documento que escribe GenerarXML.
+    Private Shared Function RaizSerializada(remesa As RaizDelMensaje) As XElement
+        Return XDocument.Parse(remesa.Serializar()).Root.Element(iso + "CstmrDrctDbtInitn")
+    End Function
+
     Private Shared Function Nombres(elemento As XElement) As String()
         Return elemento.Elements().Select(Function(hijo) hijo.Name.LocalName).ToArray()
     End Function
@@ -36,9 +41,8 @@ Public Class PruebasLibreria
 
     <Fact>
     Public Sub LaRemesaSaleConLosNombresIsoEnElOrdenDelEsquema()
-        Dim documento As XDocument = XDocument.Parse(RemesaAMano().Serializar())
-        Assert.Equal(iso + "Document", documento.Root.Name)
-        Dim raiz As XElement = documento.Root.Element(iso + "CstmrDrctDbtInitn")
+        Dim raiz As XElement = RaizSerializada(RemesaAMano())
+        Assert.Equal(iso + "Document", raiz.Parent.Name)
         Assert.Equal({"GrpHdr", "PmtInf"}, Nombres(raiz))
         Assert.Equal({"MsgId", "CreDtTm", "NbOfTxs", "InitgPty"}, Nombres(raiz.Element(iso + "GrpHdr")))
         Dim pago As XElement = raiz.Element(iso + "PmtInf")
@@ -81,7 +85,7 @@ Public Class PruebasLibreria
         remesa.Cabecera.CtrlSum = 205.88D
         remesa.PmtInf(0).DrctDbtTxInf(0).ChrgBr = ChargeBearerType1Code.CRED
         remesa.PmtInf(0).DrctDbtTxInf(0).OperacionDeAdeudoDirecto.MndtRltdInf.DtOfSgntrSpecified = False
-        Dim raiz As XElement = XDocument.Parse(remesa.Serializar()).Root.Element(iso + "CstmrDrctDbtInitn")
+        Dim raiz As XElement = RaizSerializada(remesa)
         Assert.Null(raiz.Element(iso + "GrpHdr").Element(iso + "CtrlSum"))
         Assert.Empty(raiz.Descendants(iso + "ChrgBr"))
         Assert.Empty(raiz.Descendants(iso + "DtOfSgntr"))
@@ -89,7 +93,7 @@ Public Class PruebasLibreria
         remesa.Cabecera.CtrlSumSpecified = True
         remesa.PmtInf(0).DrctDbtTxInf(0).ChrgBrSpecified = True
         remesa.PmtInf(0).ChrgBr = ChargeBearerType1Code.SLEV
-        raiz = XDocument.Parse(remesa.Serializar()).Root.Element(iso + "CstmrDrctDbtInitn")
+        raiz = RaizSerializada(remesa)
         Assert.Equal("205.88", raiz.Element(iso + "GrpHdr").Element(iso + "CtrlSum").Value)
         Assert.Equal({"SLEV", "CRED"}, raiz.Descendants(iso + "ChrgBr").Select(Function(e) e.Value))
     End Sub
@@ -100,7 +104,7 @@ Public Class PruebasLibreria
         Dim fisica As New PersonaFisica With {.Othr = {New PersonaFisicaOtraIdentificacion With {.Id = "X",
             .SchmeNm = New PersonaFisicaOtraIdentificacionNombreDelEsquema With {.ItemElementName = ItemChoiceType1.Cd, .Item = "NIF"}}}}
         remesa.PmtInf(0).UltmtCdtr = New ParteIniciadora With {.Id = New IdentificacionParteIniciadora With {.Item = fisica}}
-        Dim pago As XElement = XDocument.Parse(remesa.Serializar()).Root.Element(iso + "CstmrDrctDbtInitn").Element(iso + "PmtInf")
+        Dim pago As XElement = RaizSerializada(remesa).Element(iso + "PmtInf")
         Assert.Equal("SEPA", pago.Element(iso + "CdtrSchmeId").Element(iso + "Id").Element(iso + "OrgId").Element(iso + "Othr").Element(iso + "SchmeNm").Element(iso + "Prtry").Value)
         Assert.Equal("NIF", pago.Element(iso + "UltmtCdtr").Element(iso + "Id").Element(iso + "PrvtId").Element(iso + "Othr").Element(iso + "SchmeNm").Element(iso + "Cd").Value)
         Assert.Equal("UTIL", pago.Element(iso + "PmtTpInf").Element(iso + "CtgyPurp").Element(iso + "Cd").Value)
