@@ -140,7 +140,6 @@ Public Class frmMain
                     .OperacionDeAdeudoDirecto.MndtRltdInf.AmdmntInfDtls.OrgnlMndtId = "IDENTIFICACION DEL MANDATO ORIGINAL"
 
 
-                    .OperacionDeAdeudoDirecto.MndtRltdInf.AmdmntInfDtls = New IdentificacionDelMandato
                     .OperacionDeAdeudoDirecto.MndtRltdInf.AmdmntInfDtls.OrgnlCdtrSchmeId = New ParteIniciadora
                     .OperacionDeAdeudoDirecto.MndtRltdInf.AmdmntInfDtls.OrgnlCdtrSchmeId.Nm = "NOMBRE DEL ACREEDOR ORIGINAL"
                     Dim PropietarioNombreSH = New PersonaFisica
@@ -155,7 +154,6 @@ Public Class frmMain
                     miPersonafisicaOtersSH(0) = mipersonaFisicaOtraIdSH
                     PropietarioNombreSH.Othr = miPersonafisicaOtersSH
 
-                    .OperacionDeAdeudoDirecto.MndtRltdInf.AmdmntInfDtls.OrgnlCdtrSchmeId = New ParteIniciadora
                     .OperacionDeAdeudoDirecto.MndtRltdInf.AmdmntInfDtls.OrgnlCdtrSchmeId.Id = New IdentificacionParteIniciadora
                     .OperacionDeAdeudoDirecto.MndtRltdInf.AmdmntInfDtls.OrgnlCdtrSchmeId.Id.Item = PropietarioNombreSH
 
@@ -239,10 +237,11 @@ Public Class frmMain
         miRemesa.PmtInf = misPagos
         ' Licencia is called on the root before GenerarXML in all three generating examples.
         miRemesa.Licencia("EMPRESA DE DEMOSTRACION", "YOUR_LICENSE_SERIAL", "YOUR_LICENSE_KEY")
-        ' GetTempFileName creates an empty file with a .tmp name and returns its full path.
-        ' Replace then acts on the whole path, not only the extension, so a name such as
-        ' "tmp3F2A.tmp" becomes "xml3F2A.xml".
-        Dim ArchivoSalida As String = Path.GetTempFileName.Replace("tmp", "xml")
+        ' GetTempFileName creates an empty file with a .tmp name and returns its full path. That
+        ' file is deleted, and its name with the extension .xml is the output file.
+        Dim ArchivoTemporal As String = Path.GetTempFileName
+        File.Delete(ArchivoTemporal)
+        Dim ArchivoSalida As String = Path.ChangeExtension(ArchivoTemporal, "xml")
         ' Debug.Print is compiled only into builds with DEBUG defined, so other builds do not
         ' print the path.
         Debug.Print(ArchivoSalida)
@@ -453,7 +452,9 @@ Public Class frmMain
         Dim miDoc As New Document
         miRemesa.Licencia("EMPRESA DE DEMOSTRACION", "YOUR_LICENSE_SERIAL", "YOUR_LICENSE_KEY")
         miDoc.RaizDelMensaje = miRemesa
-        Dim ArchivoSalida As String = Path.GetTempFileName.Replace("tmp", "xml")            'Para automatizar este proceso
+        Dim ArchivoTemporal As String = Path.GetTempFileName
+        File.Delete(ArchivoTemporal)
+        Dim ArchivoSalida As String = Path.ChangeExtension(ArchivoTemporal, "xml")            'Para automatizar este proceso
         ArchivoSalida = miRemesa.GenerarXML(ArchivoSalida)
         Dim codigo As String = File.ReadAllText("Ejemplo3.txt")
         txtCodigo.Text = codigo
@@ -552,7 +553,9 @@ Public Class frmMain
         miRemesa.InformacionDelPago = misPagos
 
         miRemesa.Licencia("EMPRESA DE DEMOSTRACION", "YOUR_LICENSE_SERIAL", "YOUR_LICENSE_KEY")
-        Dim ArchivoSalida As String = Path.GetTempFileName.Replace("tmp", "xml")            'Para automatizar este proceso
+        Dim ArchivoTemporal As String = Path.GetTempFileName
+        File.Delete(ArchivoTemporal)
+        Dim ArchivoSalida As String = Path.ChangeExtension(ArchivoTemporal, "xml")            'Para automatizar este proceso
         ArchivoSalida = miRemesa.GenerarXML(ArchivoSalida)
         Dim codigo As String = File.ReadAllText("Ejemplo4.txt")
         txtCodigo.Text = codigo

@@ -1,7 +1,6 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-' Los trabajos del programa a través de sus menús y ventanas. Los ejemplos escriben en la carpeta
-' temporal, que no puede contener "tmp" (README).
+' Los trabajos del programa a través de sus menús y ventanas.
 Public Class PruebasPrograma
 
     ' Llama a abrir, que muestra un diálogo modal de tipo T, y cuando aparece le aplica accion,
