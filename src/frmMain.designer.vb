@@ -27,11 +27,11 @@ Partial Class frmMain
         Me.TestGlobalPain000800102ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TestGlobalPain000800102CargaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.EmisiónDeRemesaDeTresRecibosDomiciliadosToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.EmisiónDeRemesaDeRecibosDomiciliadosToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EmisiónDeRemesaAbreviadoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.LicenciaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AyudaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.VerLaAyudaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AcercaDeTecnolanSEPAToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.WebBrowser1 = New System.Windows.Forms.WebBrowser()
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
@@ -60,7 +60,7 @@ Partial Class frmMain
         '
         'XMLToolStripMenuItem
         '
-        Me.XMLToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TestGlobalPain000800102ToolStripMenuItem, Me.TestGlobalPain000800102CargaToolStripMenuItem, Me.ToolStripSeparator1, Me.EmisiónDeRemesaDeTresRecibosDomiciliadosToolStripMenuItem, Me.EmisiónDeRemesaAbreviadoToolStripMenuItem})
+        Me.XMLToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TestGlobalPain000800102ToolStripMenuItem, Me.TestGlobalPain000800102CargaToolStripMenuItem, Me.ToolStripSeparator1, Me.EmisiónDeRemesaDeRecibosDomiciliadosToolStripMenuItem, Me.EmisiónDeRemesaAbreviadoToolStripMenuItem})
         Me.XMLToolStripMenuItem.Name = "XMLToolStripMenuItem"
         Me.XMLToolStripMenuItem.Size = New System.Drawing.Size(67, 20)
         Me.XMLToolStripMenuItem.Text = "Ejemplos"
@@ -82,11 +82,11 @@ Partial Class frmMain
         Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
         Me.ToolStripSeparator1.Size = New System.Drawing.Size(327, 6)
         '
-        'EmisiónDeRemesaDeTresRecibosDomiciliadosToolStripMenuItem
+        'EmisiónDeRemesaDeRecibosDomiciliadosToolStripMenuItem
         '
-        Me.EmisiónDeRemesaDeTresRecibosDomiciliadosToolStripMenuItem.Name = "EmisiónDeRemesaDeTresRecibosDomiciliadosToolStripMenuItem"
-        Me.EmisiónDeRemesaDeTresRecibosDomiciliadosToolStripMenuItem.Size = New System.Drawing.Size(308, 22)
-        Me.EmisiónDeRemesaDeTresRecibosDomiciliadosToolStripMenuItem.Text = "Emisión de Remesa de Recibos Domiciliados"
+        Me.EmisiónDeRemesaDeRecibosDomiciliadosToolStripMenuItem.Name = "EmisiónDeRemesaDeRecibosDomiciliadosToolStripMenuItem"
+        Me.EmisiónDeRemesaDeRecibosDomiciliadosToolStripMenuItem.Size = New System.Drawing.Size(308, 22)
+        Me.EmisiónDeRemesaDeRecibosDomiciliadosToolStripMenuItem.Text = "Emisión de Remesa de Recibos Domiciliados"
         '
         'EmisiónDeRemesaAbreviadoToolStripMenuItem
         '
@@ -102,16 +102,16 @@ Partial Class frmMain
         '
         'AyudaToolStripMenuItem
         '
-        Me.AyudaToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem1, Me.AcercaDeTecnolanSEPAToolStripMenuItem})
+        Me.AyudaToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.VerLaAyudaToolStripMenuItem, Me.AcercaDeTecnolanSEPAToolStripMenuItem})
         Me.AyudaToolStripMenuItem.Name = "AyudaToolStripMenuItem"
         Me.AyudaToolStripMenuItem.Size = New System.Drawing.Size(53, 20)
         Me.AyudaToolStripMenuItem.Text = "Ayuda"
         '
-        'ToolStripMenuItem1
+        'VerLaAyudaToolStripMenuItem
         '
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(205, 22)
-        Me.ToolStripMenuItem1.Text = "Ver la Ayuda"
+        Me.VerLaAyudaToolStripMenuItem.Name = "VerLaAyudaToolStripMenuItem"
+        Me.VerLaAyudaToolStripMenuItem.Size = New System.Drawing.Size(205, 22)
+        Me.VerLaAyudaToolStripMenuItem.Text = "Ver la Ayuda"
         '
         'AcercaDeTecnolanSEPAToolStripMenuItem
         '
@@ -241,10 +241,10 @@ Partial Class frmMain
     Friend WithEvents TestGlobalPain000800102CargaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents WebBrowser1 As System.Windows.Forms.WebBrowser
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents EmisiónDeRemesaDeTresRecibosDomiciliadosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EmisiónDeRemesaDeRecibosDomiciliadosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LicenciaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AyudaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VerLaAyudaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AcercaDeTecnolanSEPAToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents EmisiónDeRemesaAbreviadoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer

@@ -289,7 +289,7 @@ Public Class frmMain
     ''' This builds two payment blocks, each with one direct-debit operation, using the long
     ''' property names, and shows Ejemplo3.txt beside the result.
     ''' </summary>
-    Private Sub EmisiónDeRemesaDeTresRecibosDomiciliadosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmisiónDeRemesaDeTresRecibosDomiciliadosToolStripMenuItem.Click
+    Private Sub EmisiónDeRemesaDeRecibosDomiciliadosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmisiónDeRemesaDeRecibosDomiciliadosToolStripMenuItem.Click
         'EJEMPLO MUY COMPLETO
         'ESTE CÓDIGO CONTIENE AMPLIOS COMENTARIOS Y NOTAS PARA DEJAR CLARO EL SIGNIFICADO
         'Y EL USO DE ESTA LIBRERÍA DE CLASES
@@ -479,7 +479,7 @@ Public Class frmMain
         frmLicencia.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
+    Private Sub VerLaAyudaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VerLaAyudaToolStripMenuItem.Click
         ' Process.Start opens the file with its associated program, resolved against the current
         ' working directory. A missing file or no program for PDF files raises Win32Exception.
         Process.Start("TecnolanSEPA.pdf")

@@ -40,7 +40,7 @@ Public Class PruebasPrograma
 
     <Theory>
     <InlineData("TestGlobalPain000800102ToolStripMenuItem", "Ejemplo1.txt")>
-    <InlineData("EmisiónDeRemesaDeTresRecibosDomiciliadosToolStripMenuItem", "Ejemplo3.txt")>
+    <InlineData("EmisiónDeRemesaDeRecibosDomiciliadosToolStripMenuItem", "Ejemplo3.txt")>
     <InlineData("EmisiónDeRemesaAbreviadoToolStripMenuItem", "Ejemplo4.txt")>
     Public Sub CadaEjemploMuestraSuCodigoYLaImagenDelXml(elemento As String, ejemplo As String)
         Using principal As New frmMain
