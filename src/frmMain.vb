@@ -47,15 +47,15 @@ Public Class frmMain
 
         Dim miPersonaFisica As New PersonaFisica
         miPersonaFisica.DtAndPlcOfBirth = infFechaLugarDeNacimiento(CDate("1990-12-18"), "MADRID", "MAJADAHONDA", "ES")
-        Dim miPersonafisicaOters As New PersonaFisicaOtraIdentificacion
-        With miPersonafisicaOters
+        Dim miPersonaFisicaOtra As New PersonaFisicaOtraIdentificacion
+        With miPersonaFisicaOtra
             .Id = "Persona física otra Identificacion"
             .SchmeNm = New PersonaFisicaOtraIdentificacionNombreDelEsquema
             .SchmeNm.ItemElementName = ItemChoiceType1.Propietario
             .SchmeNm.Item = "XXXX"
             .Issr = "OTRA IDENTIFICACION EMISOR"
         End With
-        miPersonaFisica.Othr = New PersonaFisicaOtraIdentificacion() {miPersonafisicaOters}
+        miPersonaFisica.Othr = New PersonaFisicaOtraIdentificacion() {miPersonaFisicaOtra}
         miCabecera.ParteIniciadora.Id = New IdentificacionParteIniciadora
         ' Id.Item takes a PersonaJuridica here and a PersonaFisica elsewhere in this file, for
         ' example for UltmtCdtr below.
@@ -145,14 +145,14 @@ Public Class frmMain
                     Dim PropietarioNombreSH = New PersonaFisica
                     ' The array is sized (0), which gives one slot. It is filled at index 0 below
                     ' before being assigned to Othr.
-                    Dim miPersonafisicaOtersSH(0) As PersonaFisicaOtraIdentificacion  'tengo que pasarle un objeto personafisicaotra y yo lo meto en una matriz
+                    Dim miPersonaFisicaOtrasSH(0) As PersonaFisicaOtraIdentificacion  'tengo que pasarle un objeto personafisicaotra y yo lo meto en una matriz
                     Dim mipersonaFisicaOtraIdSH As New PersonaFisicaOtraIdentificacion
                     mipersonaFisicaOtraIdSH.Id = "IDENTIFICACION PRIVADA"
                     mipersonaFisicaOtraIdSH.SchmeNm = New PersonaFisicaOtraIdentificacionNombreDelEsquema
                     mipersonaFisicaOtraIdSH.SchmeNm.ItemElementName = ItemChoiceType1.Propietario
                     mipersonaFisicaOtraIdSH.SchmeNm.Item = "Propietario nombre esquema"
-                    miPersonafisicaOtersSH(0) = mipersonaFisicaOtraIdSH
-                    PropietarioNombreSH.Othr = miPersonafisicaOtersSH
+                    miPersonaFisicaOtrasSH(0) = mipersonaFisicaOtraIdSH
+                    PropietarioNombreSH.Othr = miPersonaFisicaOtrasSH
 
                     .OperacionDeAdeudoDirecto.MndtRltdInf.AmdmntInfDtls.OrgnlCdtrSchmeId.Id = New IdentificacionParteIniciadora
                     .OperacionDeAdeudoDirecto.MndtRltdInf.AmdmntInfDtls.OrgnlCdtrSchmeId.Id.Item = PropietarioNombreSH
