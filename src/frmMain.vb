@@ -71,7 +71,7 @@ Public Class frmMain
                 .PmtMtd = PaymentMethod2Code.DD
                 .BtchBookgSpecified = True
                 .BtchBookg = True
-                .NbOfTxs = CStr(3)
+                .NbOfTxs = "3"
                 .CtrlSumSpecified = True
                 .CtrlSum = 2000D
                 .InformacionDelTipoDePago = New InformacionDelTipoDePago
@@ -523,9 +523,7 @@ Public Class frmMain
         Dim misPagos(1) As InformacionDelPago
         'si quisiéramos poner mas facturas
         For i As Integer = 0 To 1 'cambiar en la segunda factura por ejemplo
-            ' CType throws InvalidCastException if the helper's result is not an
-            ' InformacionDelPago.
-            Dim infoPago As InformacionDelPago = CType(infInformacionDelPago("IDENT. INF DE PAGO " & i, Now, "NOMBRE ACREEDOR", "IBAN CTA ACREEDOR", "BIC ENT ACREEDOR", miPersonaJuridica), InformacionDelPago)
+            Dim infoPago As InformacionDelPago = infInformacionDelPago("IDENT. INF DE PAGO " & i, Now, "NOMBRE ACREEDOR", "IBAN CTA ACREEDOR", "BIC ENT ACREEDOR", miPersonaJuridica)
             ' This is set after the helper call, so it replaces any type-of-payment data the
             ' helper put there.
             infoPago.InformacionDelTipoDePago = infInformacionDelTipoDePago(TipoDeSecuencia.OOFF, CodigoCategoriaDelProposito.UTIL.ToString)
