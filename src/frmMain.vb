@@ -87,7 +87,6 @@ Public Class frmMain
                 .ReqdColltnDt = Now
                 .Acreedor = New ParteIniciadora
                 .Acreedor.Nm = "NOMBRE ACREEDOR"
-                .Acreedor.DireccionPostal = New DireccionPostal
                 .Acreedor.DireccionPostal = infDireccionPostal("ES", "LINEA 1 DE DIRECCION", "LINEA 2 DE DIRECCION")
                 .CuentaDelAcreedor = New CuentaBancaria
                 .CuentaDelAcreedor.Id = New IdentificacionCuentaBancaria
@@ -405,7 +404,6 @@ Public Class frmMain
                 .IdentificacionDelPago.EndToEndId = "IDENTIFICADOR DE EXTREMOS A EXTREMO EXCESO"
 
                 'La cantidad no debe expresarse obligatorioamente en miles
-                .ImporteOrdenado = New ImporteOrdenado
                 ' The D suffix makes 205.88 a Decimal literal, so the cents are kept exactly
                 ' rather than as the nearest Double.
                 .ImporteOrdenado = infImporteOrdenado("EUR", 205.88D)
